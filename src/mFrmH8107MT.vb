@@ -182,8 +182,8 @@ Public Class mFrmH8107MT
     ''' </summary>
     Const F印刷 As Integer = 17
     Const F即印刷 As Integer = 18
-    Const FＰＤＦ As Integer = 19
-    Const FＣＳＶ As Integer = 20
+    Const ＦＰＤＦ As Integer = 19
+    Const ＦＣＳＶ As Integer = 20
 
     Public mudtItemNM(mintMax_項目) As String
 
@@ -318,6 +318,37 @@ Public Class mFrmH8107MT
 
         End With
 
+        Call sub画面定義_Read()
+
+    End Sub
+
+    '***********************************************************************************************
+    '*  【機能】　画面定義ファイルの読込み（項目ごとに 名称,Tag,Home,メモ）と入力ボックスの登録
+    '***********************************************************************************************
+    Private Sub sub画面定義_Read()
+        Dim intI As Integer = 0
+
+        mstrXml画面定義_File = gstrAPL_PATH & mstr画面定義_File
+        Using sr As New System.IO.StreamReader(mstrXml画面定義_File)
+            mXml画面定義 = CType(serializer.Deserialize(sr), XmlData)
+        End Using
+        For Each fld As System.Reflection.FieldInfo In GetType(XmlData).GetFields()
+            Dim strItem() As String = (CStr(fld.GetValue(mXml画面定義)) & ",,,").Split(","c)
+            mudt項目Data(intI).mstrName = strItem(0)
+            mudt項目Data(intI).mintTag = CInt(Val(strItem(1)))
+            mudt項目Data(intI).mintHome = CInt(Val(strItem(2)))
+            mudt項目Data(intI).mstrMemo1 = strItem(3)
+            intI += 1
+        Next
+
+        For Each ctl As Control In Me.Controls
+            If TypeOf ctl Is NnsTextBox.NnsTextBox Then
+                cntTextBox(CInt(ctl.Tag)) = ctl
+                AddHandler ctl.GotFocus, AddressOf subTextBox_GotFocus
+                AddHandler ctl.Leave, AddressOf subTextBox_Leave
+                AddHandler ctl.MouseClick, AddressOf subTextBox_MouseClick
+            End If
+        Next
     End Sub
 
     ''' <summary>
