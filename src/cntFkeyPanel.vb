@@ -42,14 +42,21 @@ Namespace cntFkeyPanel
             Controls.Add(mlblMsg)
             Controls.Add(mpbrBar)
             For intI As Integer = 1 To 12
-                mbtnKey(intI) = New FkeyButton With {.mintNo = intI, .TabStop = False,
-                    .Location = New Point(4 + (intI - 1) * 82 + ((intI - 1) \ 4) * 14, 30), .Size = New Size(78, 64),
-                    .Font = New Font("ＭＳ ゴシック", 11.25F)}
+                mbtnKey(intI) = New FkeyButton With {.mintNo = intI, .TabStop = False, .Font = New Font("ＭＳ ゴシック", 11.25F)}
                 AddHandler mbtnKey(intI).Click, AddressOf subKey_Click
                 AddHandler mbtnKey(intI).MouseLeave, AddressOf subKey_MouseLeave
                 Controls.Add(mbtnKey(intI))
             Next
             mcntFP_Init()
+        End Sub
+
+        ''' <summary>The 12 keys share the width, in groups of four.</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim intW As Integer = (Width - 36) \ 12
+            For intI As Integer = 1 To 12
+                mbtnKey(intI)?.SetBounds(4 + (intI - 1) * intW + ((intI - 1) \ 4) * 14, 28, intW - 4, Math.Min(60, Height - 30))
+            Next
         End Sub
 
         Private Function fncSlot(ByVal intNo As Integer) As Integer

@@ -11,17 +11,26 @@ Namespace cntHaedPanel
         Private ReadOnly mlblName(9) As Label
 
         Public Sub New()
-            Dim intX() As Integer = {250, 6, 6, 740, 840, 740, 840, 740, 840, 560}
             Dim intY() As Integer = {14, 10, 34, 8, 8, 30, 30, 52, 52, 74}
-            Dim intW() As Integer = {480, 200, 200, 100, 160, 100, 160, 100, 160, 440}
-            Me.Size = New Size(1012, 96)
+            Dim intW() As Integer = {480, 200, 200, 100, 120, 100, 120, 100, 120, 440}
             For intI As Integer = 0 To 9
-                mlblName(intI) = New Label With {.Location = New Point(intX(intI), intY(intI)),
+                mlblName(intI) = New Label With {.Location = New Point(6, intY(intI)),
                     .Size = New Size(intW(intI), If(intI = 0, 40, 22)), .BackColor = Color.Transparent,
                     .Font = New Font("ＭＳ ゴシック", If(intI = 0, 20.0F, 11.25F), If(intI = 0, FontStyle.Bold, FontStyle.Regular))}
                 If intI = 9 Then mlblName(intI).TextAlign = ContentAlignment.MiddleRight
                 If intI = 0 Then mlblName(intI).TextAlign = ContentAlignment.MiddleCenter
                 Controls.Add(mlblName(intI))
+            Next
+            Me.Size = New Size(1012, 96)
+        End Sub
+
+        ''' <summary>The title is centred; the numbers and the staff name keep to the right edge.</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            If mlblName(9) Is Nothing Then Exit Sub
+            mlblName(0).Left = (Width - mlblName(0).Width) \ 2
+            For intI As Integer = 9 To 3 Step -1
+                mlblName(intI).Left = If(intI Mod 2 = 0 Or intI = 9, Width - 10, mlblName(intI + 1).Left) - mlblName(intI).Width
             Next
         End Sub
 

@@ -29,23 +29,24 @@ Public Class mFrmRptPrint
 
     Private Sub mdocPrint_PrintPage(sender As Object, e As PrintPageEventArgs) Handles mdocPrint.PrintPage
         Dim g As Graphics = e.Graphics
-        Dim fntTitle As New Font("ＭＳ ゴシック", 14.0F, FontStyle.Bold)
-        Dim fntBody As New Font("ＭＳ ゴシック", 8.0F)
-        Dim sfRight As New StringFormat With {.Alignment = StringAlignment.Far}
         Dim rct As Rectangle = e.MarginBounds
-        Dim sngLine As Single = fntBody.GetHeight(g) + 4
+        ' The columns are shrunk to the page width when they are wider.
+        Dim sngScale As Single = Math.Min(1.0F, rct.Width / CSng(mintWidth.Sum()))
+        Dim fntTitle As New Font("ＭＳ ゴシック", 14.0F, FontStyle.Bold)
+        Dim fntBody As New Font("ＭＳ ゴシック", 8.0F * sngScale)
+        Dim sngLine As Single = fntBody.GetHeight(g) + 4 * sngScale
         Dim sngY As Single = rct.Top
+        Dim sngX As Single
 
         mintPage += 1
         g.DrawString(gHeaderTitle & " (" & gstrPGMID & ")", fntTitle, Brushes.Black, rct.Left, sngY)
-        g.DrawString(Format(Now, "yyyy/MM/dd HH:mm") & "   " & mintPage & " 頁", fntBody, Brushes.Black,
-                     New RectangleF(rct.Left, sngY, rct.Width, sngLine), sfRight)
+        subRight(g, Format(Now, "yyyy/MM/dd HH:mm") & "   " & mintPage & " 頁", fntBody, rct.Right, sngY)
         sngY += fntTitle.GetHeight(g) + 8
 
-        Dim sngX As Single = rct.Left
+        sngX = rct.Left
         For intI As Integer = 0 To mstrTitle.Length - 1
-            g.DrawString(mstrTitle(intI), fntBody, Brushes.Black, New RectangleF(sngX, sngY, mintWidth(intI), sngLine), sfRight)
-            sngX += mintWidth(intI)
+            sngX += mintWidth(intI) * sngScale
+            subRight(g, mstrTitle(intI), fntBody, sngX, sngY)
         Next
         sngY += sngLine
         g.DrawLine(Pens.Black, rct.Left, sngY, sngX, sngY)
@@ -54,9 +55,8 @@ Public Class mFrmRptPrint
         While mintRow < gdtbPrint.Rows.Count AndAlso sngY + sngLine <= rct.Bottom
             sngX = rct.Left
             For intI As Integer = 0 To mstrColumn.Length - 1
-                g.DrawString(Format(CDec(gdtbPrint.Rows(mintRow).Item(mstrColumn(intI))), mstrFormat(intI)), fntBody, Brushes.Black,
-                             New RectangleF(sngX, sngY, mintWidth(intI), sngLine), sfRight)
-                sngX += mintWidth(intI)
+                sngX += mintWidth(intI) * sngScale
+                subRight(g, Format(CDec(gdtbPrint.Rows(mintRow).Item(mstrColumn(intI))), mstrFormat(intI)), fntBody, sngX, sngY)
             Next
             sngY += sngLine
             mintRow += 1
@@ -64,17 +64,19 @@ Public Class mFrmRptPrint
         e.HasMorePages = mintRow < gdtbPrint.Rows.Count
     End Sub
 
+    Private Sub subRight(ByVal g As Graphics, ByVal strText As String, ByVal fnt As Font, ByVal sngRight As Single, ByVal sngY As Single)
+        g.DrawString(strText, fnt, Brushes.Black, sngRight - g.MeasureString(strText, fnt).Width, sngY)
+    End Sub
+
     Protected Overrides Sub OnShown(ByVal e As EventArgs)
         MyBase.OnShown(e)
-        mdocPrint.DefaultPageSettings.Landscape = True
         mdocPrint.DocumentName = gHeaderTitle
         Select Case gintPrintType
             Case 1
                 Me.Text = gHeaderTitle
                 Controls.Add(New PrintPreviewControl With {.Dock = DockStyle.Fill, .Document = mdocPrint, .Zoom = 0.8})
             Case 2
-                mdocPrint.PrintController = New StandardPrintController
-                mdocPrint.Print()
+                subPrinter_Write()
                 Close()
             Case 3
                 subPDF_Write()
@@ -82,13 +84,32 @@ Public Class mFrmRptPrint
         End Select
     End Sub
 
-    ''' <summary>Draws the pages as images and puts one on each page of the PDF.</summary>
-    Private Sub subPDF_Write()
+    ''' <summary>The report's pages drawn as images.</summary>
+    Private Function fncPages() As PreviewPageInfo()
         Dim ctlPreview As New PreviewPrintController
         mdocPrint.PrintController = ctlPreview
         mdocPrint.Print()
+        Return ctlPreview.GetPreviewPageInfo()
+    End Function
+
+    ''' <summary>Prints the page images on the default printer, one a sheet, with no dialog.</summary>
+    Private Sub subPrinter_Write()
+        Dim infPages() As PreviewPageInfo = fncPages()
+        Dim intPage As Integer = 0
+        Dim docImage As New PrintDocument With {.PrintController = New StandardPrintController, .DocumentName = gHeaderTitle}
+        AddHandler docImage.PrintPage,
+            Sub(sender As Object, e As PrintPageEventArgs)
+                e.Graphics.DrawImage(infPages(intPage).Image, e.PageBounds)
+                intPage += 1
+                e.HasMorePages = intPage < infPages.Length
+            End Sub
+        docImage.Print()
+    End Sub
+
+    ''' <summary>Puts the page images on the pages of the PDF.</summary>
+    Private Sub subPDF_Write()
         Using pdf As New PdfDocument
-            For Each info As PreviewPageInfo In ctlPreview.GetPreviewPageInfo()
+            For Each info As PreviewPageInfo In fncPages()
                 Dim page As PdfPage = pdf.AddPage()
                 page.Width = XUnit.FromPoint(info.PhysicalSize.Width * 0.72)
                 page.Height = XUnit.FromPoint(info.PhysicalSize.Height * 0.72)
