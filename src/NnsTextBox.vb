@@ -79,7 +79,7 @@ Namespace NnsTextBox
 
         Protected Overrides Sub OnValidating(ByVal e As CancelEventArgs)
             If Trim(Text) = "" AndAlso NnsDefault <> "" Then Text = NnsDefault
-            If fncCheck() Then
+            If Not Enabled OrElse fncCheck() Then
                 NnsErrValueSh = False
             Else
                 NnsErrValueSh = True

@@ -229,6 +229,14 @@ Public Class mFrmH8107MT
         gFrmMs_Get = Nothing
     End Sub
 
+    ''' <summary>
+    ''' Mono's Form.Close validates every box through this method, which would run the 色番 lookup
+    ''' on F1; the boxes are checked as they are left, so closing takes them as they are.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return True
+    End Function
+
     Private Sub mFrmH8107MT_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Add 20230828 "Sample"の VERを削除 ------------------------------------------
