@@ -74,7 +74,11 @@ Public Class mFrmRptPrint
         Select Case gintPrintType
             Case 1
                 Me.Text = gHeaderTitle
+                Dim btnClose As New Button With {.Text = "F1 閉じる", .Dock = DockStyle.Bottom, .Height = 40}
+                AddHandler btnClose.Click, Sub() Close()
                 Controls.Add(New PrintPreviewControl With {.Dock = DockStyle.Fill, .Document = mdocPrint, .Zoom = 0.8})
+                Controls.Add(btnClose)
+                btnClose.Focus()
             Case 2
                 subPrinter_Write()
                 Close()
