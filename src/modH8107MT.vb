@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Program-wide values: the settings read at start, the shared objects, colours and mode labels.
 ''' </summary>
-Module modH8107MT
+Public Module modH8107MT
 
     Public Const gstrPGMID As String = "H8107MT"
     Public gstrName As String = gstrPGMID

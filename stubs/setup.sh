@@ -4,9 +4,14 @@
 # Installs what is missing, starts both and (re)creates the database. Run as root.
 set -e
 cd "$(dirname "$0")/.."
-if ! command -v mysqld >/dev/null || ! command -v cupsd >/dev/null; then
+# With them, what the program and its tests run on: Mono, Xvfb and a Japanese font.
+need=""
+for p in mono-complete xvfb xauth fonts-ipafont-gothic mariadb-server cups printer-driver-cups-pdf; do
+  dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
   apt-get update -qq
-  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq mariadb-server cups printer-driver-cups-pdf >/dev/null
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
 if ! mysqladmin ping --silent 2>/dev/null; then
   mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
