@@ -61,7 +61,7 @@ INSERT INTO TANTO (KAISYA, CD, NAME, PASSWORD, TLEVEL) VALUES (1, 1, '山田 太
 
 INSERT INTO MSG VALUES (12, 12, '変更してよろしいですか？', ' ');
 INSERT INTO MSG VALUES (13, 13, '削除してよろしいですか？', ' ');
-INSERT INTO MSG VALUES (86, 42, ' 該当する商品がありません。', '登録できませんでした。');
+INSERT INTO MSG VALUES (86, 42, '該当する商品がありません。', '登録できませんでした。');
 INSERT INTO MSG VALUES (20, 20, 'ファイルの書き込みに失敗しました。', ' ');
 INSERT INTO MSG VALUES (21, 21, 'ファイルの選択を中止しました。', ' ');
 INSERT INTO MSG VALUES (22, 22, 'ファイル名の拡張子が .PDF ではありません。', ' ');
