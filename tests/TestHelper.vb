@@ -9,6 +9,7 @@ Module TestHelper
 
     Public ReadOnly Messages As New List(Of String)              'texts of the message boxes shown
     Public ReadOnly Answers As New Queue(Of Action(Of Form))     'what to do with the next dialog
+    Public ReadOnly MsgReplies As New Queue(Of DialogResult)     'answers to the next message boxes
     Private WithEvents mtmrDialog As Timer
     Private ReadOnly mlstAnswered As New List(Of Form)
 
@@ -68,6 +69,7 @@ Module TestHelper
         gobjPassWord = New mFrmPassWord
         gFrmPrint = New mFrmH8107MT_Print
         Messages.Clear()
+        MsgReplies.Clear()
         mlstAnswered.Clear()
         If mtmrDialog Is Nothing Then
             mtmrDialog = New Timer With {.Interval = 100}
@@ -113,11 +115,6 @@ Module TestHelper
 
     Private Function Field(ByVal obj As Object, ByVal strName As String) As Object
         Return obj.GetType().GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
-    End Function
-
-    ''' <summary>Answer for a Yes/No or OK message box.</summary>
-    Public Function Reply(ByVal result As DialogResult) As Action(Of Form)
-        Return Sub(frm) frm.DialogResult = result
     End Function
 
     ''' <summary>Answer for the master search: the row with this code, or Escape when 0.</summary>
@@ -168,8 +165,8 @@ Module TestHelper
             If strType = "MessageBoxForm" Then
                 Messages.Add(CStr(Field(frm, "msgbox_text")))
                 mlstAnswered.Add(frm)
-                If Answers.Count > 0 Then
-                    Answers.Dequeue()(frm)
+                If MsgReplies.Count > 0 Then
+                    frm.DialogResult = MsgReplies.Dequeue()
                 Else
                     frm.DialogResult = If(CType(Field(frm, "msgbox_buttons"), MessageBoxButtons) = MessageBoxButtons.YesNo, DialogResult.Yes, DialogResult.OK)
                 End If

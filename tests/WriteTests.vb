@@ -64,7 +64,7 @@ Public Class WriteTests
         Dim frm As mFrmH8107MT = StartMain()
         LookUp(frm, "890", "12345", "67")
         Enter(frm, "txtTEIKA", "5")
-        Answers.Enqueue(Reply(DialogResult.No))
+        MsgReplies.Enqueue(DialogResult.No)
         Key(frm, Keys.F12)
         Assert.Equal("1980|980.50|20240115|12|0| |0", Row("4512345678906"))
         Key(frm, Keys.F1)
