@@ -54,7 +54,7 @@ Public Class PrintTests
         Answers.Enqueue(SaveAs(Path.Combine(strOther, "all.csv")))
         Key(frm, Keys.F8, blnShift:=True)
         Assert.Equal(6, File.ReadAllLines(Path.Combine(strOther, "all.csv"), SJIS).Length)
-        Answers.Enqueue(Ranges("999"))
+        Answers.Enqueue(Ranges("500"))
         Answers.Enqueue(Sub(f)
                             strStart = gobjCommDB.mstrCSV_Write_Path
                             SaveAs(Nothing, blnCancel:=True)(f)
