@@ -84,7 +84,6 @@ Public Class mFrmMs_Get
         If e.KeyCode = Keys.Enter Then
             subChoose()
         ElseIf e.KeyCode = Keys.Escape Then
-            mblnOutFlag = False
             Close()
         End If
     End Sub

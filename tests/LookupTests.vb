@@ -10,12 +10,6 @@ Public Class LookupTests
             "INSERT INTO SYOHN (KAISYA,TENPO,CD,SIIRE,HINBAN_N,COLOR_N,DELDATE) VALUES (1,0,4500002000207,20,2,0,20240101)")
     End Sub
 
-    Private Sub LookUp(ByVal frm As Form, ByVal strSiire As String, ByVal strHinban As String, ByVal strColor As String)
-        Enter(frm, "txtSIIRE", strSiire)
-        Enter(frm, "txtHINBANN", strHinban)
-        Enter(frm, "txtCOLORN", strColor)
-    End Sub
-
     <Fact>
     Public Sub KeysGiveTheCodeAndShowTheProduct_ASecondLookupShowsItsOwn()
         Dim frm As mFrmH8107MT = StartMain()

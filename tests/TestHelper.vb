@@ -113,6 +113,13 @@ Module TestHelper
         Pump(300)
     End Sub
 
+    ''' <summary>仕入先, 品番 and 色番 typed in turn; leaving 色番 runs the lookup.</summary>
+    Public Sub LookUp(ByVal frm As Form, ByVal strSiire As String, ByVal strHinban As String, ByVal strColor As String)
+        Enter(frm, "txtSIIRE", strSiire)
+        Enter(frm, "txtHINBANN", strHinban)
+        Enter(frm, "txtCOLORN", strColor)
+    End Sub
+
     Private Function Field(ByVal obj As Object, ByVal strName As String) As Object
         Return obj.GetType().GetField(strName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(obj)
     End Function

@@ -8,12 +8,6 @@ Public Class WriteTests
             "INSERT INTO SYOHN (KAISYA,TENPO,CD,SIIRE,HINBAN_N,COLOR_N,BUMON,TEIKA,DKIN) VALUES (1,0,4500001000109,10,1,0,5,100,1)")
     End Sub
 
-    Private Sub LookUp(ByVal frm As Form, ByVal strSiire As String, ByVal strHinban As String, ByVal strColor As String)
-        Enter(frm, "txtSIIRE", strSiire)
-        Enter(frm, "txtHINBANN", strHinban)
-        Enter(frm, "txtCOLORN", strColor)
-    End Sub
-
     Private Function Row(ByVal strCD As String) As String
         Return CStr(SqlValue("SELECT CONCAT_WS('|', TEIKA, DKIN, HCDATE, BUMON, TNMTNO, PGMID, DELDATE) FROM SYOHN WHERE CD = " & strCD))
     End Function
