@@ -87,6 +87,7 @@ Namespace cntFkeyPanel
             mcntFPstrMsg = ""
             mpbrBar.Visible = False
             cntsubFP_Disp(1)
+            cntsubFP_Disp(5)
         End Sub
 
         ''' <summary>1, 2: show that page; 5: the message; 6: the progress bar.</summary>

@@ -227,6 +227,7 @@ Public Class mFrmH8107MT
         gobjSName = Nothing
         gobjJAN = Nothing
         gFrmMs_Get = Nothing
+        gFrmPrint.Dispose()
     End Sub
 
     ''' <summary>

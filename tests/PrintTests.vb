@@ -27,7 +27,7 @@ Public Class PrintTests
     End Function
 
     Private Function PanelMessage() As String
-        Return CType(gFrmPrint.Controls.Find("CntFP", True)(0), cntFkeyPanel.cntFkeyPanel).mcntFPstrMsg
+        Return gFrmPrint.Controls.Find("CntFP", True)(0).Controls.OfType(Of Label)().First().Text
     End Function
 
     <Fact>
@@ -50,9 +50,14 @@ Public Class PrintTests
 
         Dim strOther As String = Path.Combine(mstrDir, "sub")
         Directory.CreateDirectory(strOther)
-        Answers.Enqueue(Ranges())
+        Dim strShown As String = Nothing
+        Answers.Enqueue(Sub(f)
+                            strShown = PanelMessage()
+                            Ranges()(f)
+                        End Sub)
         Answers.Enqueue(SaveAs(Path.Combine(strOther, "all.csv")))
         Key(frm, Keys.F8, blnShift:=True)
+        Assert.Equal("", strShown)
         Assert.Equal(6, File.ReadAllLines(Path.Combine(strOther, "all.csv"), SJIS).Length)
         Answers.Enqueue(Ranges("500"))
         Answers.Enqueue(Sub(f)
