@@ -249,12 +249,16 @@ Public Class mFrmH8107MT
         ' 共通処理開始
         If (gobjCommDB.pfc共通開始(Nothing) = False) Then
             MsgBox("プログラム開始できませんでした。強制終了します。")
+            Me.Dispose()
+            End
 
             Exit Sub
         End If
         ' データベースオープン
         If (gobjCommDB.pfcDBOpen = False) Then
             MsgBox("データベースに接続できませんでした。強制終了します。")
+            Me.Dispose()
+            End
 
             Exit Sub
         End If
@@ -814,6 +818,7 @@ Public Class mFrmH8107MT
         ElseIf e = Fフリー Then
             mint処理区分 = フリー
             Call sub処理区分画面設定()
+            Exit Sub
 
             '-------------------------------------------------------------------------------
             '   変更処理
@@ -821,6 +826,7 @@ Public Class mFrmH8107MT
         ElseIf e = F変更 Then
             mint処理区分 = 変更
             Call sub処理区分画面設定()
+            Exit Sub
 
             '-------------------------------------------------------------------------------
             '   削除処理
@@ -828,6 +834,7 @@ Public Class mFrmH8107MT
         ElseIf e = F削除 Then
             mint処理区分 = 削除
             Call sub処理区分画面設定()
+            Exit Sub
 
             '-------------------------------------------------------------------------------
             '   実行処理
@@ -837,8 +844,10 @@ Public Class mFrmH8107MT
             If NnsTextBox.NnsTextBox.NnsErrValueSh = True Then
                 ' 20240412 bug 3-2 印刷設定画面でテキストボックスのエラーした場合にF11を押しても画面遷移しない（マウスで＊ボタン押下する）事象について
                 Me.SelectNextControl(Me.ActiveControl, True, True, True, True)
+                Exit Sub
             ElseIf mblnMsgErrFlag = True Then                                   '2012/04/05
                 Me.SelectNextControl(cntTextBox(mintLastControl), True, True, True, True)
+                Exit Sub
             Else
                 Call sub実行処理()
             End If
@@ -892,8 +901,8 @@ Public Class mFrmH8107MT
 
         End If
 
-        ' After any key, including F実行 and the print keys, control falls through to sub画面初期化. That
-        ' puts the screen back to the code-entry state.
+        ' The mode keys and an F実行 stopped by an input error return above. Every other key falls
+        ' through to sub画面初期化, which puts the screen back to the code-entry state.
         e = 0         'イベントフラグのリセット add 2012.02.22
         '（エラー発生時のEvent_Fkeyの再度発生させない）
         Call sub画面初期化()

@@ -97,12 +97,14 @@ Public Class mFrmH8107MT_Print
                         If gdtbPrint.Rows.Count > 0 Then
                             gintPrintType = 1 ' プリンター設定1 画面有り
                             frmRptPrint.ShowDialog()
+                            frmRptPrint.Dispose()
                             frmRptPrint = Nothing
                         End If
                     Case 2 ' プリンター設定 2 即印刷
                         Call SubPrint_Data_Get_Main()
                         If gdtbPrint.Rows.Count > 0 Then
                             frmRptPrint.ShowDialog()
+                            frmRptPrint.Dispose()
                             frmRptPrint = Nothing
                         End If
                     Case 3 ' PDF作成
@@ -119,6 +121,7 @@ Public Class mFrmH8107MT_Print
                             ' 0.
                             If intRtn = 0 Then  'pdf正常にファイル作成
                                 frmRptPrint.ShowDialog()
+                                frmRptPrint.Dispose()
                                 frmRptPrint = Nothing
                             End If
                         Else
@@ -165,7 +168,7 @@ Public Class mFrmH8107MT_Print
             gobjCommDB.psbログ出力ERR(gstrPGMID, strSQL, Nothing)
             FncSQL_Read_Exec = False
         End Try
-        mdrdMate.Close()
+        If mdrdMate IsNot Nothing Then mdrdMate.Close()
     End Function
 #End Region
 #Region "   SQLデータ更新  "
@@ -218,7 +221,7 @@ Public Class mFrmH8107MT_Print
             gobjCommDB.psbログ出力ERR(gstrPGMID, strSQL, Nothing)
             FncSQL_Read_Exec_Table = False
         End Try
-        mdrdMate.Close()
+        If mdrdMate IsNot Nothing Then mdrdMate.Close()
     End Function
 #End Region
 
@@ -233,12 +236,12 @@ Public Class mFrmH8107MT_Print
         Dim iBumonE As Integer
 
 
-        iSiireS = CInt(txtSiireS.Text)
-        iSiireE = CInt(txtSiireE.Text)
-        iHinbannS = CInt(txtHinbannS.Text)
-        iHinbannE = CInt(txtHinbannE.Text)
-        iBumonS = CInt(txtBumonS.Text)
-        iBumonE = CInt(txtBumonE.Text)
+        iSiireS = CInt(Val(txtSiireS.Text))
+        iSiireE = CInt(Val(txtSiireE.Text))
+        iHinbannS = CInt(Val(txtHinbannS.Text))
+        iHinbannE = CInt(Val(txtHinbannE.Text))
+        iBumonS = CInt(Val(txtBumonS.Text))
+        iBumonE = CInt(Val(txtBumonE.Text))
 
         ' The table is emptied before the query so that a failed read leaves it with zero rows and
         ' the Rows.Count checks in the F12 handler skip output instead of using old data.

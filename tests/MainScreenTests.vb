@@ -5,7 +5,7 @@ Public Class MainScreenTests
     <Fact>
     Public Sub StartShowsHeaderKeysAndFreeMode_F1SavesStaff()
         Sql("DELETE FROM TANTO WHERE CD <> 1")
-        Dim frm As mFrmH8107MT = StartMain("Xml担当者", "1")
+        Dim frm As mFrmH8107MT = StartMain("Xml担当者", "1", "XmlメンテMode", "0")
         Dim strHead As String = String.Join("|", CType(frm.Controls.Find("CntHP", True)(0), cntHaedPanel.cntHeadPanel).mcntHP_NAME)
         Assert.Equal("商品マスタ メンテナンス|H8107MT|Ver 1.0.0.0|店舗番号:|1|端末番号:|1|担当者:|1|山田 太郎", strHead)
         Assert.Equal({True, False, True, False, True, False, True, True, False, False, False, False},

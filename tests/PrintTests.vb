@@ -73,9 +73,20 @@ Public Class PrintTests
     <Fact>
     Public Sub NoRowsCancelAndWrongNameWriteNothing()
         Dim frm As mFrmH8107MT = StartMain("XmlCSV_WRITE_PATHLast", mstrDir)
+        Sql("RENAME TABLE SYOHN TO SYOHN_OFF")
+        Try
+            Answers.Enqueue(Ranges())
+            Key(frm, Keys.F8, blnShift:=True)
+        Finally
+            Sql("RENAME TABLE SYOHN_OFF TO SYOHN")
+        End Try
+        Assert.Empty(Messages)
+
         Answers.Enqueue(Ranges("600", "800"))
         Key(frm, Keys.F8, blnShift:=True)
-        Assert.Equal({"プリント対象データーはありませんでした。"}, Messages)
+        Answers.Enqueue(Ranges("-", ""))
+        Key(frm, Keys.F8, blnShift:=True)
+        Assert.Equal({"プリント対象データーはありませんでした。", "プリント対象データーはありませんでした。"}, Messages)
 
         Answers.Enqueue(Ranges())
         Answers.Enqueue(SaveAs(Nothing, blnCancel:=True))

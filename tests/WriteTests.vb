@@ -41,8 +41,8 @@ Public Class WriteTests
     <Fact>
     Public Sub DeleteMarksTheRowAndItIsNoLongerFound()
         Dim frm As mFrmH8107MT = StartMain()
-        Key(frm, Keys.F8)
         LookUp(frm, "890", "12345", "67")
+        Key(frm, Keys.F8)
         Assert.Equal("削除", frm.Controls.Find("lbl処理区分", True)(0).Text)
         Key(frm, Keys.F12)
         Assert.Equal({"削除してよろしいですか？"}, Messages)
@@ -61,6 +61,14 @@ Public Class WriteTests
         MsgReplies.Enqueue(DialogResult.No)
         Key(frm, Keys.F12)
         Assert.Equal("1980|980.50|20240115|12|0| |0", Row("4512345678906"))
+
+        ' an input error: F12 moves on and keeps the product on screen
+        LookUp(frm, "890", "12345", "67")
+        Enter(frm, "txtTEIKA", "1234567890")
+        Key(frm, Keys.F12)
+        Assert.Equal("4512345678906", Box(frm, "txtSYOHN").Text)
+        Assert.Equal("1980|980.50|20240115|12|0| |0", Row("4512345678906"))
+        Key(frm, Keys.F3)
         Key(frm, Keys.F1)
     End Sub
 
