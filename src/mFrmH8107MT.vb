@@ -474,13 +474,13 @@ Public Class mFrmH8107MT
             ' 帳票出力ボタンの追加
 
             '      ＊（使用する）の場合：True,Trueに設定する
-            CntFP.mcntFPintF_FUNC(F設定) = True
+            CntFP.mcntFPintF_FUNC(F印刷) = True
             ' These overwrite the 設定 setup made above for slot 17. The later values win, so the
             ' button reads F5 表示.
-            CntFP.mcntFPstrL_NAME(F設定) = "F5"
-            CntFP.mcntFPstrB_NAME(F設定) = "表示"
-            CntFP.mcntFPcolBColor(F設定) = gcolB表示
-            CntFP.mcntFPcolFColor(F設定) = gcolF表示
+            CntFP.mcntFPstrL_NAME(F印刷) = "F5"
+            CntFP.mcntFPstrB_NAME(F印刷) = "表示"
+            CntFP.mcntFPcolBColor(F印刷) = gcolB表示
+            CntFP.mcntFPcolFColor(F印刷) = gcolF表示
             '
             CntFP.mcntFPintF_FUNC(F即印刷) = True
             CntFP.mcntFPstrL_NAME(F即印刷) = "F6"
@@ -686,7 +686,7 @@ Public Class mFrmH8107MT
         Fkey(F設定) = False
         Fkey(F郵便) = False
         '---2014/11/13
-        Fkey(F設定) = True
+        Fkey(F印刷) = True
         Fkey(F即印刷) = True
         Fkey(ＦＰＤＦ) = True
         Fkey(ＦＣＳＶ) = True
@@ -855,7 +855,7 @@ Public Class mFrmH8107MT
             '----------------------------------
             '   印刷表示（画面）処理
             '----------------------------------
-        ElseIf e = F設定 Then
+        ElseIf e = F印刷 Then
 
             ' Set just before ShowDialog to choose the output path, one value per button: 1 表示, 2
             ' 即印字, 3 PDF, 4 CSV.
@@ -1314,7 +1314,7 @@ Public Class mFrmH8107MT
             Fkey(F検索) = False
             Fkey(F担当) = False
             Fkey(F設定) = False
-            Fkey(F設定) = False
+            Fkey(F印刷) = False
             Fkey(F即印刷) = False
             Fkey(ＦＰＤＦ) = False
             Fkey(ＦＣＳＶ) = False
