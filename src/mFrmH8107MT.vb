@@ -381,7 +381,7 @@ Public Class mFrmH8107MT
         Me.Text = " "
         With CntHP
             .mcntHP_NAME(0) = "商品マスタ メンテナンス"
-            CntHP.mcntHP_NAME(1) = gstrPGMID
+            .mcntHP_NAME(1) = gstrPGMID
             .mcntHP_NAME(2) = gstrVER
             .mcntHP_NAME(3) = "店舗番号:"
             .mcntHP_NAME(4) = gintIni店舗
@@ -529,16 +529,6 @@ Public Class mFrmH8107MT
             Call subTANTO_Get(False)                        '担当者処理_Get
         Loop
 
-        ' 商品マスタに仕入№０は必ずセットされている為
-        Dim wSNAME As New clsSNAME.mclsSNAME
-        wSNAME.mcnnMate = gobjCommDB.mcnnMate
-        wSNAME.mobjcommDB = gobjCommDB
-        With wSNAME.mudtSNAME(0)
-            .mintKAISYA = gintIni会社
-            .mintMAIN = 999
-            .mlngSUB = 271
-        End With
-
         '---------------------------------------------------------------------------------------
         Call CntHP.mcntHP_Disp()
         txtSIIRE.Focus()
@@ -566,7 +556,7 @@ Public Class mFrmH8107MT
         With CType(sender, NnsTextBox.NnsTextBox)
             ' The Tag must parse to an item number from 0 to 72, the upper bound of mudt項目Data.
             ' CInt throws on an empty or non-numeric Tag.
-            intI = CInt(CType(sender, NnsTextBox.NnsTextBox).Tag)
+            intI = CInt(.Tag)
             lblMemo1.Text = mudt項目Data(intI).mstrMemo1
 
         End With
@@ -575,17 +565,14 @@ Public Class mFrmH8107MT
     '*** 位置にしたがってＦキー押されたかをチェック
     Private Sub CntFP_cntFkey_Mouse(ByVal e As Boolean, ByVal intI As Integer) Handles CntFP.cntFkey_Mouse
 
-        Dim intI_Txt As Integer
-        intI_Txt = CInt(Me.ActiveControl.Tag)
         If e = False Then
             mblnChk_Cancel = False                'こぼれ玉の対策
             mblnFButton_On = False                  '2012/04/05 追加
             Exit Sub
         End If
         ' 中止の時
-        If (1 = intI Or 3 = intI Or 13 = intI) AndAlso intI = 3 Then
-            ' The condition reduces to intI = 3, so only the F中止 slot sets mbln中止. sub入力制限
-            ' consumes the flag and skips its range check once.
+        If intI = F中止 Then
+            ' sub入力制限 consumes the flag and skips its range check once.
             mbln中止 = True
         End If
 
@@ -599,7 +586,6 @@ Public Class mFrmH8107MT
     '----------------------------------------------------------
     Private Sub subTextBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim intI As Integer
         Dim intI_Tab As Integer
         Dim intI_Txt As Integer
 
@@ -607,14 +593,13 @@ Public Class mFrmH8107MT
         With CType(sender, NnsTextBox.NnsTextBox)
             ' The same Tag rule as on focus applies here. mintTag is the item number used for the
             ' checks, and it is kept in mintLastControl.
-            intI_Txt = CInt(CType(sender, NnsTextBox.NnsTextBox).Tag)
+            intI_Txt = CInt(.Tag)
             intI_Tab = mudt項目Data(intI_Txt).mintTag
             ' 入力チェック
             Call sub入力制限(CType(sender, NnsTextBox.NnsTextBox), intI_Tab)
             Call sub入力form(CType(sender, NnsTextBox.NnsTextBox), intI_Tab)
 
             mintLastControl = intI_Tab
-            intI = CType(sender, NnsTextBox.NnsTextBox).TabIndex
 
         End With
 
@@ -793,7 +778,6 @@ Public Class mFrmH8107MT
 
 
     Private Sub CntFP_cntFkey_Down(ByVal e As Integer) Handles CntFP.cntFkey_Down
-        Dim wrpt As New mFrmRptPrint
         '----------------------------------
         '   終了処理
         '----------------------------------
@@ -1126,7 +1110,6 @@ Public Class mFrmH8107MT
     '****************************************************************************************************
     Private Sub sub実行処理()
         Dim strMsg As String
-        Dim intResult As Integer
         Dim blnSyohn As Boolean
         Dim blnRtn As Boolean
         Dim wResult As DialogResult
@@ -1201,11 +1184,11 @@ Public Class mFrmH8107MT
 
     Private Sub txtCOLORN_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCOLORN.Validated
 
-        Dim cndSiire As Long
+        Dim clngSIIRE As Long
         Dim clngHINBANN As Long
         Dim clngCOLORN As Long
         '
-        cndSiire = CLng(txtSIIRE.Text)
+        clngSIIRE = CLng(txtSIIRE.Text)
         clngHINBANN = CLng(txtHINBANN.Text)
         clngCOLORN = CLng(txtCOLORN.Text)
 
@@ -1213,7 +1196,7 @@ Public Class mFrmH8107MT
         glngJAN = 0
         ' 頭の5.６７番目に会社設定 04202
 
-        glngJAN = gintJanHead * 10000000000 + clngHINBANN * 100000 + clngCOLORN * 1000 + cndSiire
+        glngJAN = gintJanHead * 10000000000 + clngHINBANN * 100000 + clngCOLORN * 1000 + clngSIIRE
 
         '
         With gobjJAN
@@ -1296,9 +1279,9 @@ Public Class mFrmH8107MT
 
         ' Only フリー, 変更 and 削除 may continue, and フリー is promoted to 変更. Afterwards the mode is 2 or
         ' 3, which sub実行処理 relies on. Only F中止, F変更, F削除 and F実行 stay enabled.
-        If mint処理区分 = 0 Or mint処理区分 = 2 Or mint処理区分 = 3 Then
-            If mint処理区分 = 0 Then
-                mint処理区分 = 2
+        If mint処理区分 = フリー Or mint処理区分 = 変更 Or mint処理区分 = 削除 Then
+            If mint処理区分 = フリー Then
+                mint処理区分 = 変更
             End If
             Call sub処理区分画面設定()
 
@@ -1385,8 +1368,8 @@ Public Class mFrmH8107MT
             .mudtSYOHN(0).mintBHDATE = CInt(Replace(txtBHDATE.Text, "/", ""))
             ' CDec accepts the grouped text, so "1,234" becomes 1234. txtDkin keeps two decimals,
             ' so "12.50" becomes 12.5.
-            .mudtSYOHN(0).mdecTEIKA = CDec((txtTEIKA.Text))
-            .mudtSYOHN(0).mdecUKIN = CDec((txtUKIN.Text))
+            .mudtSYOHN(0).mdecTEIKA = CDec(txtTEIKA.Text)
+            .mudtSYOHN(0).mdecUKIN = CDec(txtUKIN.Text)
             .mudtSYOHN(0).mdecDKIN = CDec(txtDkin.Text)
             .mudtSYOHN(0).mintSSDATE = CInt(Replace(txtSSDATE.Text, "/", ""))
             .mudtSYOHN(0).mintESDATE = CInt(Replace(txtESDATE.Text, "/", ""))

@@ -78,8 +78,8 @@ Public Class mFrmH8107MT_Print
     Private Sub Frm_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' Key codes 112 to 135 are F1 to F24, so subtracting 111 gives the function key number 1
         ' to 24 that the panel expects, for example F12 (123) becomes 12.
-        If CInt(e.KeyCode) >= 112 And CInt(e.KeyCode) <= 135 Then '//e.keycode >= F1 and <= F24
-            Call CntFP.cntFkey_Down_Chk(CInt(e.KeyCode) - 111)
+        If e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F24 Then
+            Call CntFP.cntFkey_Down_Chk(e.KeyCode - 111)
         End If
     End Sub
 #End Region
